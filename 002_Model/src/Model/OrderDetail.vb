@@ -1,0 +1,652 @@
+Imports System
+Imports System.ComponentModel
+Imports System.Text
+Imports Telerik.OpenAccess
+Imports System.Xml.Serialization
+Imports System.Data.Services.Common
+
+Namespace Model
+''' <summary>
+''' The mapper identifies instances by OrderDetail.ID. The data service keys them by the OrderID and
+''' ProductID properties. Both refer to the same pair of fields.
+''' </summary>
+<Persistent([Identity] := GetType(OrderDetail.ID))> _
+<DataServiceKey("OrderID","ProductID")> _
+Public Class OrderDetail
+    Implements System.ComponentModel.INotifyPropertyChanging
+    Implements System.ComponentModel.INotifyPropertyChanged
+    Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+
+	''' <summary>
+	''' The backing fields below are managed by the mapper. Reading or writing them directly skips
+	''' both the state manager and the change notifications, so outside the enhanced methods go
+	''' through the properties.
+	''' </summary>
+	Private orderID_Renamed As Integer
+	Private productID_Renamed As Integer
+	Private discount_Renamed As Single
+	Private quantity_Renamed As Short
+	Private unitPrice_Renamed As Decimal
+	Private order_Renamed As Model.Order
+
+	Public Sub New()
+	End Sub
+
+	Public Event PropertyChanging As System.ComponentModel.PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+	
+	Protected Overridable Sub OnPropertyChanging(propertyName As String)
+		' PropertyChangingEvent is the backing delegate Visual Basic creates for the event. It is
+		' Nothing while no handler is attached, and in that case nothing is raised.
+		If Not PropertyChangingEvent Is Nothing Then
+			RaiseEvent PropertyChanging(Me, New System.ComponentModel.PropertyChangingEventArgs(propertyName))
+		End If
+	End Sub
+	
+    Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+
+	
+	Protected Overridable Sub OnPropertyChanged(propertyName As String)
+		If Not PropertyChangedEvent Is Nothing Then
+			RaiseEvent PropertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+		End If
+	End Sub
+	
+    ''' <summary>
+    ''' Object identity used by the mapper. It holds the same two key values that the CopyKeyFields
+    ''' methods copy to and from the entity.
+    ''' </summary>
+    Public Class ID
+          Implements Telerik.OpenAccess.IObjectId
+        Public orderID_Renamed As Integer
+        Public productID_Renamed As Integer
+        Public Sub New ()
+        End Sub
+        ''' <summary>
+        ''' Parses the form produced by ToString: "10248-11" gives order 10248 and product 11. If
+        ''' the string has no '-', IndexOf returns -1 and Substring throws
+        ''' ArgumentOutOfRangeException. A non-numeric part throws FormatException.
+        ''' </summary>
+        Public Sub New (s As String)
+            Dim idx As Integer
+            Dim start As Integer = 0
+            idx = s.IndexOf("-"c, start)
+            Me.orderID_Renamed = Integer.Parse(s.Substring(start, idx - start))
+            start = idx + 1
+            idx = s.IndexOf("-"c, start)
+            Me.productID_Renamed = Integer.Parse(s.Substring(start))
+        End Sub
+
+		''' <summary>
+		''' Two IDs are equal only when both the order and product numbers match. An object of any
+		''' other type, including Nothing, is never equal.
+		''' </summary>
+		Public Overrides Function Equals(o As Object) As Boolean
+            If Me Is o Then
+                Return True
+            End If
+            If Not (TypeOf(o) Is OrderDetail.ID) Then
+                Return False
+            End If
+            Dim k As OrderDetail.ID = DirectCast(o, OrderDetail.ID)
+            If Not (Me.orderID_Renamed = k.orderID_Renamed) Then
+                Return False
+            End If
+            If Not (Me.productID_Renamed = k.productID_Renamed) Then
+                Return False
+            End If
+            Return True
+        End Function
+
+		Public Overrides Function GetHashCode() As Integer
+            Dim result As Int32 = 0
+            ' This works out to 29 * orderID + productID, because Integer.GetHashCode returns the
+            ' value itself. For example, order 10248 and product 11 give 29 * 10248 + 11 = 297203.
+            ' Equal IDs always produce equal hashes, as Equals requires.
+            result = (29 * result) + Me.orderID_Renamed.GetHashCode
+            result = (29 * result) + Me.productID_Renamed.GetHashCode
+            Return result
+        End Function
+
+        ''' <summary>
+        ''' Writes the order number, a '-' and then the product number, for example "10248-11". The
+        ''' string constructor reads this form back.
+        ''' </summary>
+        Public Overrides Function ToString() As String
+            Dim returnValue As StringBuilder = New StringBuilder
+            returnValue.Append(Me.orderID_Renamed).Append("-")
+            returnValue.Append(Me.productID_Renamed)
+            Return returnValue.ToString
+        End Function
+    End Class
+	
+	<FieldAlias("orderID_Renamed")> _
+Public Property OrderID() As Integer
+		Get
+			Return OpenAccessEnhancedGetorderID_Renamed(Me)
+		End Get
+
+		Set
+			' Changing is raised before the write and Changed after it. Both are raised even when
+			' the new value equals the old one, and also when the write is delegated to the state
+			' manager.
+			Me.OnPropertyChanging("OrderID")
+			OpenAccessEnhancedSetorderID_Renamed(Me, value)
+			Me.OnPropertyChanged("OrderID")
+
+		End Set
+
+	End Property
+	
+	<FieldAlias("productID_Renamed")> _
+Public Property ProductID() As Integer
+		Get
+			Return OpenAccessEnhancedGetproductID_Renamed(Me)
+		End Get
+
+		Set
+			Me.OnPropertyChanging("ProductID")
+			OpenAccessEnhancedSetproductID_Renamed(Me, value)
+			Me.OnPropertyChanged("ProductID")
+
+		End Set
+
+	End Property
+	
+	<FieldAlias("discount_Renamed")> _
+Public Property Discount() As Single
+		Get
+			Return OpenAccessEnhancedGetdiscount_Renamed(Me)
+		End Get
+
+		Set
+			Me.OnPropertyChanging("Discount")
+			OpenAccessEnhancedSetdiscount_Renamed(Me, value)
+			Me.OnPropertyChanged("Discount")
+
+		End Set
+
+	End Property
+	
+	<FieldAlias("quantity_Renamed")> _
+Public Property Quantity() As Int16
+		Get
+			Return OpenAccessEnhancedGetquantity_Renamed(Me)
+		End Get
+
+		Set
+			Me.OnPropertyChanging("Quantity")
+			OpenAccessEnhancedSetquantity_Renamed(Me, value)
+			Me.OnPropertyChanged("Quantity")
+
+		End Set
+
+	End Property
+
+	
+	<FieldAlias("unitPrice_Renamed")> _
+Public Property UnitPrice() As Decimal
+		Get
+			Return OpenAccessEnhancedGetunitPrice_Renamed(Me)
+		End Get
+
+		Set
+			Me.OnPropertyChanging("UnitPrice")
+			OpenAccessEnhancedSetunitPrice_Renamed(Me, value)
+			Me.OnPropertyChanged("UnitPrice")
+
+		End Set
+
+	End Property
+	
+	<FieldAlias("order_Renamed")> _
+Public Property [Order]() As Model.Order
+		Get
+			Return OpenAccessEnhancedGetorder_Renamed(Me)
+		End Get
+
+		Set
+			' Assigning the Order reference does not update OrderID. The two are set independently
+			' here.
+			Me.OnPropertyChanging("Order")
+			OpenAccessEnhancedSetorder_Renamed(Me, value)
+			Me.OnPropertyChanged("Order")
+
+		End Set
+
+	End Property
+
+#Region "Enhanced Methods by OpenAccess Enhancer"
+
+	<NonSerialized()> _
+	Protected OpenAccessEnhancedStateManager As Telerik.OpenAccess.SPI.dataobjects.StateManager
+	<NonSerialized()> _
+	Protected OpenAccessEnhancedFlags As Int16
+	''' <summary>
+	''' The six slots are numbered by field name in alphabetical order: discount 0, orderID 1, order
+	''' 2, productID 3, quantity 4, unitPrice 5. The FieldInfo array in the shared constructor, both
+	''' Select Case blocks and every index passed to the state manager must use this same numbering.
+	''' This count must also equal the 6 returned by OpenAccessEnhancedGetManagedFieldCount.
+	''' </summary>
+	Private Shared ReadOnly OpenAccessEnhancedSlotCount As Integer = 6
+    Private Shared ReadOnly OpenAccessEnhancedInheritedFieldCount As Integer = 0
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetorderID_Renamed(a As OrderDetail) As Int32
+		Return a.orderID_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetorderID_Renamed(a As OrderDetail, b As Int32)
+		 ' The key setters route through the manager whenever one is attached, regardless of
+		 ' flags. Without a manager they write the field directly.
+		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+         If c Is Nothing
+            a.orderID_Renamed = b
+         Else
+			c.setIntField(a, 1 + OpenAccessEnhancedInheritedFieldCount, a.orderID_Renamed, b)
+		End If
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetproductID_Renamed(a As OrderDetail) As Int32
+		Return a.productID_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetproductID_Renamed(a As OrderDetail, b As Int32)
+		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+         If c Is Nothing
+            a.productID_Renamed = b
+         Else
+			c.setIntField(a, 3 + OpenAccessEnhancedInheritedFieldCount, a.productID_Renamed, b)
+		End If
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetdiscount_Renamed(a As OrderDetail) As Single
+		' Discount, quantity and unit price are read through the state manager only when flags are
+		' positive, a manager is attached and the slot is not yet loaded. In every other case the
+		' backing field is returned as it is.
+		If a.OpenAccessEnhancedFlags > 0 Then
+			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If b IsNot Nothing
+				Dim c As Integer = 0 + OpenAccessEnhancedInheritedFieldCount
+				If Not b.isLoaded(a, c) Then
+					Return b.getFloatField(a, c, a.discount_Renamed)
+				End If
+			End If
+		End If
+		Return a.discount_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetdiscount_Renamed(a As OrderDetail, b As Single)
+		' This setter tests flags <> 0, while the getter tests > 0. So negative flags still route
+		' writes through the manager, but reads come straight from the field.
+		If Not a.OpenAccessEnhancedFlags = 0 Then
+			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If c isNot Nothing
+				c.setFloatField(a, 0 + OpenAccessEnhancedInheritedFieldCount, a.discount_Renamed, b)
+                Return
+            End If
+		End If
+		a.discount_Renamed = b
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetquantity_Renamed(a As OrderDetail) As Int16
+		If a.OpenAccessEnhancedFlags > 0 Then
+			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If b IsNot Nothing
+				Dim c As Integer = 4 + OpenAccessEnhancedInheritedFieldCount
+				If Not b.isLoaded(a, c) Then
+					Return b.getShortField(a, c, a.quantity_Renamed)
+				End If
+			End If
+		End If
+		Return a.quantity_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetquantity_Renamed(a As OrderDetail, b As Int16)
+		If Not a.OpenAccessEnhancedFlags = 0 Then
+			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If c IsNot Nothing
+				c.setShortField(a, 4 + OpenAccessEnhancedInheritedFieldCount, a.quantity_Renamed, b)
+                Return
+            End If
+		End If
+		a.quantity_Renamed = b
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetunitPrice_Renamed(a As OrderDetail) As Decimal
+		If a.OpenAccessEnhancedFlags > 0 Then
+			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If b IsNot Nothing
+				Dim c As Integer = 5 + OpenAccessEnhancedInheritedFieldCount
+				If Not b.isLoaded(a, c) Then
+					Return b.getDecimalField(a, c, a.unitPrice_Renamed)
+				End If
+			End If
+		End If
+		Return a.unitPrice_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetunitPrice_Renamed(a As OrderDetail, b As Decimal)
+		If Not a.OpenAccessEnhancedFlags = 0 Then
+			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+            If c IsNot Nothing
+				c.setDecimalField(a, 5 + OpenAccessEnhancedInheritedFieldCount, a.unitPrice_Renamed, b)
+                Return
+            End If
+		End If
+        a.unitPrice_Renamed = b
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetorder_Renamed(a As OrderDetail) As Model.Order
+		' Unlike the scalar getters, the Order reference ignores the flags. It asks the manager
+		' whenever one is attached and the slot is not loaded.
+		Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+		If b IsNot Nothing
+			Dim c As Integer = 2 + OpenAccessEnhancedInheritedFieldCount
+			If Not b.isLoaded(a, c) Then
+				Return DirectCast(b.getObjectField(a, c, a.order_Renamed), Model.Order)
+			End If
+		End If
+		Return a.order_Renamed
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Sub OpenAccessEnhancedSetorder_Renamed(a As OrderDetail, b As Model.Order)
+		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
+         If c Is Nothing
+            a.order_Renamed = b
+         Else
+			c.setObjectField(a, 2 + OpenAccessEnhancedInheritedFieldCount, a.order_Renamed, b)
+		End If
+	End Sub
+	
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedIsPersistent() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsPersistent
+		' An instance with no state manager, such as one made with New, reports not persistent,
+		' not transactional, not new, not dirty and not deleted.
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return False
+		End If
+ 		Return OpenAccessEnhancedStateManager.isPersistent(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedIsTransactional() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsTransactional
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return False
+		End If
+ 		Return OpenAccessEnhancedStateManager.isTransactional(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedIsNew() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsNew
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return False
+		End If
+ 		Return OpenAccessEnhancedStateManager.isNew(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedIsDirty() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsDirty
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return False
+		End If
+ 		Return OpenAccessEnhancedStateManager.isDirty(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedIsDeleted() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsDeleted
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return False
+		End If
+ 		Return OpenAccessEnhancedStateManager.isDeleted(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Sub OpenAccessEnhancedMakeDirty(a As String) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
+		' Without a state manager, marking a field dirty does nothing.
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return
+		End If
+		OpenAccessEnhancedStateManager.makeDirty(Me, a)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedGetPersistenceManager() As Telerik.OpenAccess.SPI.IPersistenceManager Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetPersistenceManager
+		' Returns Nothing when the instance is not attached to a persistence manager.
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return Nothing
+		End If
+ 		Return OpenAccessEnhancedStateManager.GetPersistenceManager(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedGetObjectId() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetObjectId
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return Nothing
+		End If
+ 		Return OpenAccessEnhancedStateManager.getObjectId(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Function OpenAccessEnhancedGetTransactionalObjectId() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetTransactionalObjectId
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return Nothing
+		End If
+ 		Return OpenAccessEnhancedStateManager.getTransactionalObjectId(Me)
+	End Function 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedReplaceStateManager(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
+		' An attached manager decides its own replacement through replacingStateManager. The new
+		' manager is stored directly only when none is attached yet.
+		If OpenAccessEnhancedStateManager IsNot Nothing Then
+			OpenAccessEnhancedStateManager = OpenAccessEnhancedStateManager.replacingStateManager(Me, a)
+		Else
+			OpenAccessEnhancedStateManager = a
+		End If
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedReplaceField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
+		' The state manager pushes a value into one slot. Any slot outside 0 to 5 throws
+		' MemberAccessException.
+		Select Case a - OpenAccessEnhancedInheritedFieldCount
+			Case 0
+				Me.discount_Renamed = Me.OpenAccessEnhancedStateManager.replacingFloatField(Me, a)
+				Return
+			Case 1
+				Me.orderID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, a)
+				Return
+			Case 2
+				Me.order_Renamed = DirectCast(Me.OpenAccessEnhancedStateManager.replacingObjectField(Me, a), Model.Order)
+				Return
+			Case 3
+				Me.productID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, a)
+				Return
+			Case 4
+				Me.quantity_Renamed = Me.OpenAccessEnhancedStateManager.replacingShortField(Me, a)
+				Return
+			Case 5
+				Me.unitPrice_Renamed = Me.OpenAccessEnhancedStateManager.replacingDecimalField(Me, a)
+				Return
+		End Select
+		Throw New System.MemberAccessException("Internal error: struct slot access (replaceField_invalidSlotNumber, slot=-1)")
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedProvideField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
+		' This hands the current value of one slot to the state manager. It uses the same
+		' numbering and the same failure for an unknown slot as OpenAccessEnhancedReplaceField.
+		Select Case a - OpenAccessEnhancedInheritedFieldCount
+			Case 0
+				Me.OpenAccessEnhancedStateManager.providedFloatField(Me, a, Me.discount_Renamed)
+				Return
+			Case 1
+				Me.OpenAccessEnhancedStateManager.providedIntField(Me, a, Me.orderID_Renamed)
+				Return
+			Case 2
+				Me.OpenAccessEnhancedStateManager.providedObjectField(Me, a, Me.order_Renamed)
+				Return
+			Case 3
+				Me.OpenAccessEnhancedStateManager.providedIntField(Me, a, Me.productID_Renamed)
+				Return
+			Case 4
+				Me.OpenAccessEnhancedStateManager.providedShortField(Me, a, Me.quantity_Renamed)
+				Return
+			Case 5
+				Me.OpenAccessEnhancedStateManager.providedDecimalField(Me, a, Me.unitPrice_Renamed)
+				Return
+		End Select
+		Throw New System.MemberAccessException("Internal error: struct slot access (provideField_invalidSlotNumber, slot=-1)")
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedCopyField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Sub OpenAccessEnhancedPreSerialize() Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedPreSerialize
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return
+		End If
+		OpenAccessEnhancedStateManager.preSerialize(Me)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedReplaceFlags() Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFlags
+		If OpenAccessEnhancedStateManager Is Nothing Then
+			Return
+		End If
+		OpenAccessEnhancedFlags = OpenAccessEnhancedStateManager.replacingFlags(Me)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Sub OpenAccessEnhancedReplaceFields(a As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
+		Dim b As Integer = 0
+		' Applies each slot in array order. An invalid slot throws partway through, after the
+		' earlier slots have already been applied.
+		While b < a.Length
+			Me.OpenAccessEnhancedReplaceField(a(b))
+			b += 1
+		End While
+	End Sub 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Sub OpenAccessEnhancedProvideFields(a As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
+		Dim b As Integer = 0
+		While b < a.Length
+			Me.OpenAccessEnhancedProvideField(a(b))
+			b += 1
+		End While
+	End Sub 
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Sub OpenAccessEnhancedCopyFields(a As Object, b As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
+	End Sub 
+
+	''' <summary>
+	''' Registers the type with the runtime, passing the FieldInfo array in slot order. x(5) gives
+	''' six elements, indexes 0 to 5. Reordering this array without changing the slot numbers
+	''' elsewhere would route values into the wrong fields.
+	''' </summary>
+	Shared Sub New()
+		Dim x(5) As Reflection.FieldInfo
+        x(0) = GetType(OrderDetail).GetField("discount_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        x(1) = GetType(OrderDetail).GetField("orderID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        x(2) = GetType(OrderDetail).GetField("order_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        x(3) = GetType(OrderDetail).GetField("productID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        x(4) = GetType(OrderDetail).GetField("quantity_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        x(5) = GetType(OrderDetail).GetField("unitPrice_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+		Dim y As Type = Nothing
+		Telerik.OpenAccess.RT.PersistentClassesRegistry.RegisterType(GetType(OrderDetail), x, y, New OrderDetail)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Int32
+		' Stays in step with OpenAccessEnhancedSlotCount. Both describe the six managed fields.
+		Return 6 + OpenAccessEnhancedInheritedFieldCount
+	End Function
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, b As Object)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
+		' The argument must be an OrderDetail.ID. Any other type makes DirectCast throw
+		' InvalidCastException.
+		Dim b As Model.OrderDetail.ID = DirectCast(a, Model.OrderDetail.ID)
+		b.orderID_Renamed = Me.orderID_Renamed
+		b.productID_Renamed = Me.productID_Renamed
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, b As Object)
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Object)
+		' Writes the backing fields directly, so no change events are raised and no state manager
+		' is involved.
+		Dim b As Model.OrderDetail.ID = DirectCast(a, Model.OrderDetail.ID)
+		Me.orderID_Renamed = b.orderID_Renamed
+		Me.productID_Renamed = b.productID_Renamed
+	End Sub
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object
+		Return New Model.OrderDetail.ID
+	End Function
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(s As String) As Object
+		Return New Model.OrderDetail.ID(s)
+	End Function
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager, b As Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+		' Order matters here. The manager must be attached before ReplaceFlags, which returns
+		' early without one. The key fields are then copied straight into the backing fields,
+		' bypassing the setters, so no change events are raised and no manager calls are made.
+		Dim c As OrderDetail = New OrderDetail
+		c.OpenAccessEnhancedReplaceStateManager(a)
+		c.OpenAccessEnhancedReplaceFlags()
+		c.OpenAccessEnhancedCopyKeyFieldsFromObjectId(b)
+		Return c
+	End Function
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+		Dim b As OrderDetail = New OrderDetail
+		b.OpenAccessEnhancedReplaceStateManager(a)
+		b.OpenAccessEnhancedReplaceFlags()
+		Return b
+	End Function
+
+	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
+	Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object
+		' The manager's preSerialize step runs before the shallow copy is taken. The copy is then
+		' detached: it has no manager, so its getters and setters fall through to its own fields
+		' even though flags is 1.
+		Me.OpenAccessEnhancedPreSerialize()
+		 Dim b As OrderDetail = DirectCast(Me.MemberwiseClone, OrderDetail)
+		' Flags set to 1 with no manager make the getters return the copied field values.
+		b.OpenAccessEnhancedFlags = 1
+		b.OpenAccessEnhancedStateManager = Nothing
+		Return b
+	End Function
+
+#End Region
+
+End Class
+End Namespace
