@@ -831,4 +831,433 @@ Namespace ServiceReference1
             End Set
         End Property
     End Class
+    
+    '''<summary>
+    '''There are no comments for OASilverlightTestApp.ServiceReference1.Customer in the schema.
+    '''</summary>
+    <DataServiceKeyAttribute("CustomerID")>  _
+    Public Class Customer
+        
+        Private _CustomerID As String
+        
+        Private _Address As String
+        
+        Private _Bool1 As Nullable(Of Boolean)
+        
+        Private _City As String
+        
+        Private _CompanyName As String
+        
+        Private _ContactName As String
+        
+        Private _ContactTitle As String
+        
+        Private _Country As String
+        
+        Private _Fax As String
+        
+        Private _Phone As String
+        
+        Private _PostalCode As String
+        
+        Private _Region As String
+        
+        '''<summary>
+        '''Create a new Customer object.
+        '''</summary>
+        '''<param name="customerID">Initial value of CustomerID.</param>
+        Public Shared Function CreateCustomer(ByVal customerID As String) As Customer
+            Dim newCustomer As Customer = New Customer()
+            newCustomer.CustomerID = customerID
+            Return newCustomer
+        End Function
+        
+        '''<summary>
+        '''There are no comments for Property CustomerID in the schema.
+        '''</summary>
+        Public Property CustomerID() As String
+            Get
+                Return Me._CustomerID
+            End Get
+            Set
+                Me._CustomerID = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Address in the schema.
+        '''</summary>
+        Public Property Address() As String
+            Get
+                Return Me._Address
+            End Get
+            Set
+                Me._Address = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Bool1 in the schema.
+        '''</summary>
+        Public Property Bool1() As Nullable(Of Boolean)
+            Get
+                Return Me._Bool1
+            End Get
+            Set
+                Me._Bool1 = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property City in the schema.
+        '''</summary>
+        Public Property City() As String
+            Get
+                Return Me._City
+            End Get
+            Set
+                Me._City = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property CompanyName in the schema.
+        '''</summary>
+        Public Property CompanyName() As String
+            Get
+                Return Me._CompanyName
+            End Get
+            Set
+                Me._CompanyName = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property ContactName in the schema.
+        '''</summary>
+        Public Property ContactName() As String
+            Get
+                Return Me._ContactName
+            End Get
+            Set
+                Me._ContactName = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property ContactTitle in the schema.
+        '''</summary>
+        Public Property ContactTitle() As String
+            Get
+                Return Me._ContactTitle
+            End Get
+            Set
+                Me._ContactTitle = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Country in the schema.
+        '''</summary>
+        Public Property Country() As String
+            Get
+                Return Me._Country
+            End Get
+            Set
+                Me._Country = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Fax in the schema.
+        '''</summary>
+        Public Property Fax() As String
+            Get
+                Return Me._Fax
+            End Get
+            Set
+                Me._Fax = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Phone in the schema.
+        '''</summary>
+        Public Property Phone() As String
+            Get
+                Return Me._Phone
+            End Get
+            Set
+                Me._Phone = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property PostalCode in the schema.
+        '''</summary>
+        Public Property PostalCode() As String
+            Get
+                Return Me._PostalCode
+            End Get
+            Set
+                Me._PostalCode = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Region in the schema.
+        '''</summary>
+        Public Property Region() As String
+            Get
+                Return Me._Region
+            End Get
+            Set
+                Me._Region = value
+            End Set
+        End Property
+    End Class
+    
+    '''<summary>
+    '''There are no comments for OASilverlightTestApp.ServiceReference1.Supplier in the schema.
+    '''</summary>
+    <DataServiceKeyAttribute("SupplierID")>  _
+    Public Class Supplier
+        
+        Private _SupplierID As Integer
+        
+        Private _Address As String
+        
+        Private _City As String
+        
+        Private _CompanyName As String
+        
+        Private _ContactName As String
+        
+        Private _ContactTitle As String
+        
+        Private _Country As String
+        
+        Private _Fax As String
+        
+        Private _HomePage As String
+        
+        Private _Phone As String
+        
+        Private _PostalCode As String
+        
+        Private _Region As String
+        
+        '''<summary>
+        '''Create a new Supplier object.
+        '''</summary>
+        '''<param name="supplierID">Initial value of SupplierID.</param>
+        Public Shared Function CreateSupplier(ByVal supplierID As Integer) As Supplier
+            Dim newSupplier As Supplier = New Supplier()
+            newSupplier.SupplierID = supplierID
+            Return newSupplier
+        End Function
+        
+        '''<summary>
+        '''There are no comments for Property SupplierID in the schema.
+        '''</summary>
+        Public Property SupplierID() As Integer
+            Get
+                Return Me._SupplierID
+            End Get
+            Set
+                Me._SupplierID = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Address in the schema.
+        '''</summary>
+        Public Property Address() As String
+            Get
+                Return Me._Address
+            End Get
+            Set
+                Me._Address = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property City in the schema.
+        '''</summary>
+        Public Property City() As String
+            Get
+                Return Me._City
+            End Get
+            Set
+                Me._City = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property CompanyName in the schema.
+        '''</summary>
+        Public Property CompanyName() As String
+            Get
+                Return Me._CompanyName
+            End Get
+            Set
+                Me._CompanyName = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property ContactName in the schema.
+        '''</summary>
+        Public Property ContactName() As String
+            Get
+                Return Me._ContactName
+            End Get
+            Set
+                Me._ContactName = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property ContactTitle in the schema.
+        '''</summary>
+        Public Property ContactTitle() As String
+            Get
+                Return Me._ContactTitle
+            End Get
+            Set
+                Me._ContactTitle = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Country in the schema.
+        '''</summary>
+        Public Property Country() As String
+            Get
+                Return Me._Country
+            End Get
+            Set
+                Me._Country = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Fax in the schema.
+        '''</summary>
+        Public Property Fax() As String
+            Get
+                Return Me._Fax
+            End Get
+            Set
+                Me._Fax = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property HomePage in the schema.
+        '''</summary>
+        Public Property HomePage() As String
+            Get
+                Return Me._HomePage
+            End Get
+            Set
+                Me._HomePage = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Phone in the schema.
+        '''</summary>
+        Public Property Phone() As String
+            Get
+                Return Me._Phone
+            End Get
+            Set
+                Me._Phone = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property PostalCode in the schema.
+        '''</summary>
+        Public Property PostalCode() As String
+            Get
+                Return Me._PostalCode
+            End Get
+            Set
+                Me._PostalCode = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Region in the schema.
+        '''</summary>
+        Public Property Region() As String
+            Get
+                Return Me._Region
+            End Get
+            Set
+                Me._Region = value
+            End Set
+        End Property
+    End Class
+    
+    '''<summary>
+    '''There are no comments for OASilverlightTestApp.ServiceReference1.Shipper in the schema.
+    '''</summary>
+    <DataServiceKeyAttribute("ShipperID")>  _
+    Public Class Shipper
+        
+        Private _ShipperID As Integer
+        
+        Private _CompanyName As String
+        
+        Private _Phone As String
+        
+        '''<summary>
+        '''Create a new Shipper object.
+        '''</summary>
+        '''<param name="shipperID">Initial value of ShipperID.</param>
+        Public Shared Function CreateShipper(ByVal shipperID As Integer) As Shipper
+            Dim newShipper As Shipper = New Shipper()
+            newShipper.ShipperID = shipperID
+            Return newShipper
+        End Function
+        
+        '''<summary>
+        '''There are no comments for Property ShipperID in the schema.
+        '''</summary>
+        Public Property ShipperID() As Integer
+            Get
+                Return Me._ShipperID
+            End Get
+            Set
+                Me._ShipperID = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property CompanyName in the schema.
+        '''</summary>
+        Public Property CompanyName() As String
+            Get
+                Return Me._CompanyName
+            End Get
+            Set
+                Me._CompanyName = value
+            End Set
+        End Property
+        
+        '''<summary>
+        '''There are no comments for Property Phone in the schema.
+        '''</summary>
+        Public Property Phone() As String
+            Get
+                Return Me._Phone
+            End Get
+            Set
+                Me._Phone = value
+            End Set
+        End Property
+    End Class
 End Namespace

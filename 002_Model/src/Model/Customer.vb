@@ -8,7 +8,7 @@ Namespace Model
 ''' private field, not the property, so renaming customerID_Renamed means updating this string, the
 ''' FieldAlias strings and the reflection lookups in Shared Sub New together.
 ''' </summary>
-<Persistent(IdentityField:="customerID_Renamed")> 
+<Persistent(IdentityField:="customerID_Renamed"), System.Serializable()> 
 Public Class Customer 
 Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
 
@@ -624,11 +624,11 @@ Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyField(ByVal no As Integer)
+	Public Overridable Sub OpenAccessEnhancedCopyField(ByVal no As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Sub OpenAccessEnhancedPreSerialize()
+	Public Sub OpenAccessEnhancedPreSerialize() Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedPreSerialize
 		If OpenAccessEnhancedStateManager Is Nothing Then
 			Return
 		End If
@@ -766,7 +766,7 @@ Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object
+	Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMemberwiseClone
 		' Lets the state manager act on this instance before its fields are copied, so the copy
 		' takes whatever state that leaves behind.
 		Me.OpenAccessEnhancedPreSerialize()

@@ -48,7 +48,7 @@ Public Class Order
 #Region "Inserted by OpenAccess: DO NOT CHANGE"
 #Region "OpenAccess Interface"
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedIsPersistent() As Boolean
+Public Function OpenAccessEnhancedIsPersistent() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsPersistent
 		' With no state manager attached, as on a new or deserialized order, every status query
 		' returns False and the id and manager lookups return Nothing.
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return False
@@ -56,56 +56,56 @@ Public Function OpenAccessEnhancedIsPersistent() As Boolean
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedIsTransactional() As Boolean
+Public Function OpenAccessEnhancedIsTransactional() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsTransactional
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return False
 		Return OpenAccessEnhancedStateManager.isTransactional(Me)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedIsNew() As Boolean
+Public Function OpenAccessEnhancedIsNew() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsNew
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return False
 		Return OpenAccessEnhancedStateManager.isNew(Me)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedIsDirty() As Boolean
+Public Function OpenAccessEnhancedIsDirty() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsDirty
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return False
 		Return OpenAccessEnhancedStateManager.isDirty(Me)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedIsDeleted() As Boolean
+Public Function OpenAccessEnhancedIsDeleted() As Boolean Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedIsDeleted
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return False
 		Return OpenAccessEnhancedStateManager.isDeleted(Me)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Sub OpenAccessEnhancedMakeDirty(ByVal s As String)
+Public Sub OpenAccessEnhancedMakeDirty(ByVal s As String) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
 		' Does nothing on a detached instance.
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return
 		OpenAccessEnhancedStateManager.makeDirty(Me, s)
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedGetPersistenceManager() As Telerik.OpenAccess.SPI.IPersistenceManager
+Public Function OpenAccessEnhancedGetPersistenceManager() As Telerik.OpenAccess.SPI.IPersistenceManager Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetPersistenceManager
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return Nothing
 		Return OpenAccessEnhancedStateManager.GetPersistenceManager(Me)		
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedGetObjectId() As Object
+Public Function OpenAccessEnhancedGetObjectId() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetObjectId
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return Nothing
 		Return OpenAccessEnhancedStateManager.getObjectId(Me)	
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Function OpenAccessEnhancedGetTransactionalObjectId() As Object
+Public Function OpenAccessEnhancedGetTransactionalObjectId() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedGetTransactionalObjectId
 		If (OpenAccessEnhancedStateManager Is Nothing) Then Return Nothing
 		Return OpenAccessEnhancedStateManager.getTransactionalObjectId(Me)		
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedReplaceStateManager(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager)
+Public Overridable Sub OpenAccessEnhancedReplaceStateManager(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
 		If (Not Me.OpenAccessEnhancedStateManager Is Nothing) Then
 			Me.OpenAccessEnhancedStateManager = Me.OpenAccessEnhancedStateManager.replacingStateManager(Me, sm)
 		Else 
@@ -114,7 +114,7 @@ Public Overridable Sub OpenAccessEnhancedReplaceStateManager(ByVal sm As Telerik
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedReplaceField(ByVal index As Integer)
+Public Overridable Sub OpenAccessEnhancedReplaceField(ByVal index As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
 		' index is the absolute slot number. Subtracting the inherited count gives the slot within
 		' Order, while the state manager still receives the absolute index. With no inherited
 		' fields both are the same, so index 5 is orderID_Renamed. Numbers outside 0 to 14 throw
@@ -145,7 +145,7 @@ Public Overridable Sub OpenAccessEnhancedReplaceField(ByVal index As Integer)
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedProvideField(ByVal index As Integer)
+Public Overridable Sub OpenAccessEnhancedProvideField(ByVal index As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
 		' Hands each field's current value to the state manager. The mapping from slot to field
 		' must mirror ReplaceField exactly.
 		Dim fieldNumberWithInhericance As Integer = index - OpenAccessEnhancedInheritedFieldCount
@@ -171,18 +171,18 @@ Public Overridable Sub OpenAccessEnhancedProvideField(ByVal index As Integer)
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedCopyField(ByVal index As Integer)
+Public Overridable Sub OpenAccessEnhancedCopyField(ByVal index As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Sub OpenAccessEnhancedPreSerialize()
+Public Sub OpenAccessEnhancedPreSerialize() Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedPreSerialize
 		If Not Me.OpenAccessEnhancedStateManager Is Nothing Then 
 			Me.OpenAccessEnhancedStateManager.preSerialize(Me)
 		End If
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedReplaceFlags()
+Public Overridable Sub OpenAccessEnhancedReplaceFlags() Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFlags
 		If NOT Me.OpenAccessEnhancedStateManager Is Nothing Then
 			Me.OpenAccessEnhancedFlags = Me.OpenAccessEnhancedStateManager.replacingFlags(Me)
 		Else
@@ -191,7 +191,7 @@ Public Overridable Sub OpenAccessEnhancedReplaceFlags()
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Sub OpenAccessEnhancedReplaceFields(ByVal fieldNumbers As System.Int32())
+Public Sub OpenAccessEnhancedReplaceFields(ByVal fieldNumbers As System.Int32()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
 		dim i as Integer
 		for i = 0 To fieldNumbers.Length - 1 Step 1		
 			OpenAccessEnhancedReplaceField(fieldNumbers(i))
@@ -199,7 +199,7 @@ Public Sub OpenAccessEnhancedReplaceFields(ByVal fieldNumbers As System.Int32())
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Sub OpenAccessEnhancedProvideFields(ByVal fieldNumbers As System.Int32())
+Public Sub OpenAccessEnhancedProvideFields(ByVal fieldNumbers As System.Int32()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
 		dim i as Integer
 		for i = 0 To fieldNumbers.Length - 1 Step 1		
 			OpenAccessEnhancedProvideField(fieldNumbers(i))
@@ -207,7 +207,7 @@ Public Sub OpenAccessEnhancedProvideFields(ByVal fieldNumbers As System.Int32())
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Sub OpenAccessEnhancedCopyFields(ByVal sourceObject As Object, ByVal fieldNumbers As System.Int32())
+Public Sub OpenAccessEnhancedCopyFields(ByVal sourceObject As Object, ByVal fieldNumbers As System.Int32()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
 		' Do nothing
 End Sub
 
@@ -255,18 +255,18 @@ Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Integer
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal [of] As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, ByVal oid as Object)
+Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal [of] As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, ByVal oid as Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
 	' Do nothing
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal oid as Object)
+Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal oid as Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
 	  Dim typedId As Telerik.OpenAccess.RT.OID.IntIdentity = CType(oid, Telerik.OpenAccess.RT.OID.IntIdentity)
 	  Throw New System.MemberAccessException("Called CopyKeyFieldsToOjectId with Single Field Id.")
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal [of] As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, ByVal oid as Object)
+Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal [of] As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, ByVal oid as Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
 	' Do nothing
 End Sub
 
@@ -279,19 +279,19 @@ Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal oid 
 End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object
+Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
 	' Builds the object id from the current orderID_Renamed, so an order whose ID is still 0
 	' yields an id with key 0.
 	Return New Telerik.OpenAccess.RT.OID.IntIdentity(GetType(Model.Order), Me.orderID_Renamed)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal id as String) As Object
+Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal id as String) As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
 	Return New Telerik.OpenAccess.RT.OID.IntIdentity(GetType(Model.Order), id)
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager, ByVal keys as Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager, ByVal keys as Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
 	Dim instance As Model.Order = New Model.Order()
 	instance.OpenAccessEnhancedReplaceStateManager(sm)
 	instance.OpenAccessEnhancedReplaceFlags()
@@ -300,7 +300,7 @@ Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.Op
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
 	' Creates an instance for the state manager with no key. Unlike the overload with keys,
 	' orderID_Renamed stays 0 until it is set.
 	Dim instance As Model.Order = New Model.Order		
@@ -310,7 +310,7 @@ Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As Telerik.Op
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object				
+Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMemberwiseClone
 	Me.OpenAccessEnhancedPreSerialize()	
 	Dim clone As Model.Order = CType(Me.MemberwiseClone(), Model.Order)
 	clone.OpenAccessEnhancedFlags = 1

@@ -10,7 +10,7 @@ Namespace Model
 ''' The mapper identifies instances by OrderDetail.ID. The data service keys them by the OrderID and
 ''' ProductID properties. Both refer to the same pair of fields.
 ''' </summary>
-<Persistent([Identity] := GetType(OrderDetail.ID))> _
+<Persistent([Identity] := GetType(OrderDetail.ID)), System.Serializable()> _
 <DataServiceKey("OrderID","ProductID")> _
 Public Class OrderDetail
     Implements System.ComponentModel.INotifyPropertyChanging
@@ -578,7 +578,7 @@ Public Property [Order]() As Model.Order
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, b As Object)
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, b As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -591,7 +591,7 @@ Public Property [Order]() As Model.Order
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, b As Object)
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, b As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -604,17 +604,17 @@ Public Property [Order]() As Model.Order
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object
+	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
 		Return New Model.OrderDetail.ID
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(s As String) As Object
+	Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(s As String) As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
 		Return New Model.OrderDetail.ID(s)
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager, b As Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager, b As Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
 		' Order matters here. The manager must be attached before ReplaceFlags, which returns
 		' early without one. The key fields are then copied straight into the backing fields,
 		' bypassing the setters, so no change events are raised and no manager calls are made.
@@ -626,7 +626,7 @@ Public Property [Order]() As Model.Order
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
+	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
 		Dim b As OrderDetail = New OrderDetail
 		b.OpenAccessEnhancedReplaceStateManager(a)
 		b.OpenAccessEnhancedReplaceFlags()
@@ -634,7 +634,7 @@ Public Property [Order]() As Model.Order
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object
+	Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMemberwiseClone
 		' The manager's preSerialize step runs before the shallow copy is taken. The copy is then
 		' detached: it has no manager, so its getters and setters fall through to its own fields
 		' even though flags is 1.

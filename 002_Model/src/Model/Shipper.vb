@@ -354,17 +354,17 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldSupplier, ByVal b As Object)
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldSupplier, ByVal b As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As Object)
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
         Dim b As RT.OID.IntIdentity = CType(a, RT.OID.IntIdentity)
         Throw New System.MemberAccessException("Called CopyKeyFieldsToOjectId with Single Field Id.")
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldConsumer, ByVal b As Object)
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldConsumer, ByVal b As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
@@ -376,19 +376,19 @@ Public Class Shipper
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object
+    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance() As Object Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
         ' Built from the current key value, so calling this before ShipperID is set gives an
         ' identity with key 0.
         Return New RT.OID.IntIdentity(GetType(Shipper), shipperID_Renamed)
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal a As String) As Object
+    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal a As String) As Object Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
         Return New RT.OID.IntIdentity(GetType(Shipper), a)
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager, ByVal b As Object) As SPI.dataobjects.PersistenceCapable
+    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager, ByVal b As Object) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
         ' Order matters: the manager must be attached before ReplaceFlags can read flags from it,
         ' and the key is copied last, straight into the field, without change tracking.
         Dim c As Shipper = New Shipper()
@@ -399,7 +399,7 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager) As SPI.dataobjects.PersistenceCapable
+    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
         Dim b As Shipper = New Shipper()
         b.OpenAccessEnhancedReplaceStateManager(a)
         b.OpenAccessEnhancedReplaceFlags()
