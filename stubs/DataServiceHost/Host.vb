@@ -61,13 +61,12 @@ Public Class Host
     ''' </summary>
     Private Sub Serve()
         While Me.listener.IsListening
-            Dim context As HttpListenerContext
             Try
-                context = Me.listener.GetContext()
-            Catch ex As Exception When TypeOf ex Is HttpListenerException OrElse TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is InvalidOperationException
-                Return
+                Me.Handle(Me.listener.GetContext())
+            Catch ex As Exception
+                ' Close ends GetContext; a request that the listener has answered itself, such as
+                ' one refused for a missing length, cannot be answered again.
             End Try
-            Me.Handle(context)
         End While
     End Sub
 
