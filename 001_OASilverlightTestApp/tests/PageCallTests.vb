@@ -1,5 +1,3 @@
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Page's data calls, made as Page makes them, against the back end's host started on a free port.
 ''' </summary>

@@ -1,5 +1,3 @@
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Starts the host with OADataService on a free port of this machine for the tests of a class.
 ''' </summary>
