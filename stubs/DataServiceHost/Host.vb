@@ -98,10 +98,8 @@ Public Class Host
         Dim setName As String = Nothing
         Dim key As String = Nothing
         Split(segments(0), setName, key)
-        Dim setProperty As PropertyInfo = Me.dataSourceType.GetProperty(setName)
-        If setProperty Is Nothing OrElse Not IsEntitySet(setProperty) Then Throw New RequestError(404, "Resource not found for the segment '" & setName & "'.")
+        Dim query As IQueryable = Me.SetQuery(source, setName)
         Me.Authorize(setName, method, key)
-        Dim query As IQueryable = CType(setProperty.GetValue(source, Nothing), IQueryable)
 
         If method = "POST" AndAlso segments.Length = 1 AndAlso key Is Nothing Then
             Dim entry As XElement = ReadBody(http.Request).Root
@@ -155,10 +153,13 @@ Public Class Host
             Dim navigationProperty As PropertyInfo = NavigationPropertyOf(target, navigation)
             Dim linked As Object
             If method = "DELETE" Then
-                Dim linkedType As Type = navigationProperty.PropertyType.GetGenericArguments()(0)
-                linked = Me.Resolve(source, Me.SetOf(linkedType).Name & "(" & linkedKey & ")")
+                linked = Me.Resolve(source, Me.SetOf(navigationProperty.PropertyType.GetGenericArguments()(0)).Name, linkedKey)
             Else
-                linked = Me.Resolve(source, ReadBody(http.Request).Root.Value)
+                Dim uri As String = ReadBody(http.Request).Root.Value
+                If uri.StartsWith(Me.address.ToString()) Then uri = uri.Substring(Me.address.ToString().Length)
+                Dim linkedSet As String = Nothing
+                Split(Global.System.Uri.UnescapeDataString(uri), linkedSet, linkedKey)
+                linked = Me.Resolve(source, linkedSet, linkedKey)
             End If
             Select Case method
                 Case "PUT", "MERGE"
@@ -231,18 +232,22 @@ Public Class Host
     End Function
 
     ''' <summary>
-    ''' The entity at an address, absolute or relative to the service, such as Customers('ALFKI').
+    ''' The query of an entity set of the data source; an unknown set is not found.
     ''' </summary>
-    Private Function Resolve(ByVal source As Object, ByVal uri As String) As Object
-        If uri.StartsWith(Me.address.ToString()) Then uri = uri.Substring(Me.address.ToString().Length)
-        Dim setName As String = Nothing
-        Dim key As String = Nothing
-        Split(Global.System.Uri.UnescapeDataString(uri), setName, key)
+    Private Function SetQuery(ByVal source As Object, ByVal setName As String) As IQueryable
         Dim setProperty As PropertyInfo = Me.dataSourceType.GetProperty(setName)
-        If setProperty Is Nothing OrElse key Is Nothing Then Throw New RequestError(404, "Resource not found for '" & uri & "'.")
-        Dim query As IQueryable = CType(setProperty.GetValue(source, Nothing), IQueryable)
+        If setProperty Is Nothing OrElse Not IsEntitySet(setProperty) Then Throw New RequestError(404, "Resource not found for the segment '" & setName & "'.")
+        Return CType(setProperty.GetValue(source, Nothing), IQueryable)
+    End Function
+
+    ''' <summary>
+    ''' The entity of a set with a key, such as Customers and 'ALFKI', through GetResource.
+    ''' </summary>
+    Private Function Resolve(ByVal source As Object, ByVal setName As String, ByVal key As String) As Object
+        If key Is Nothing Then Throw New RequestError(404, "A key is needed for '" & setName & "'.")
+        Dim query As IQueryable = Me.SetQuery(source, setName)
         query = Where(query, KeyValues(query.ElementType, key))
-        If Not query.Cast(Of Object)().Any() Then Throw New RequestError(404, "Resource not found for '" & uri & "'.")
+        If Not query.Cast(Of Object)().Any() Then Throw New RequestError(404, "Resource not found for '" & setName & "(" & key & ")'.")
         Return CType(source, IUpdatable).GetResource(query, Nothing)
     End Function
 
