@@ -48,8 +48,7 @@ Public Class Host
 
     Public Sub Open()
         Me.listener.Start()
-        Dim worker As New Threading.Thread(AddressOf Me.Serve) With {.IsBackground = True}
-        worker.Start()
+        Me.listener.BeginGetContext(AddressOf Me.Serve, Nothing)
     End Sub
 
     Public Sub Close()
@@ -57,17 +56,17 @@ Public Class Host
     End Sub
 
     ''' <summary>
-    ''' Answers one request at a time.
+    ''' Answers one request at a time: the next is awaited once this one is answered, and none
+    ''' after Close.
     ''' </summary>
-    Private Sub Serve()
-        While Me.listener.IsListening
-            Try
-                Me.Handle(Me.listener.GetContext())
-            Catch ex As Exception
-                ' Close ends GetContext; a request that the listener has answered itself, such as
-                ' one refused for a missing length, cannot be answered again.
-            End Try
-        End While
+    Private Sub Serve(ByVal result As IAsyncResult)
+        Try
+            Me.Handle(Me.listener.EndGetContext(result))
+        Catch ex As Exception
+            ' Close ends the wait for a request; a request that the listener has answered itself,
+            ' such as one refused for a missing length, cannot be answered again.
+        End Try
+        If Me.listener.IsListening Then Me.listener.BeginGetContext(AddressOf Me.Serve, Nothing)
     End Sub
 
     ''' <summary>
