@@ -88,9 +88,11 @@ Public Class DataContextTests
     End Sub
 
     <Fact>
-    Public Sub GetResourceRefusesTwoRowsAndTheWrongType()
+    Public Sub GetResourceRefusesNoRowTwoRowsAndTheWrongType()
         Save(NewOrder(11031, "Reims"), NewOrder(11032, "Reims"))
         Using context As New OADataContext()
+            Dim none As IQueryable = context.Orders.Where(Function(o) o.OrderID = 11039)
+            Assert.Throws(Of Telerik.OpenAccess.Exceptions.NoSuchObjectException)(Function() context.GetResource(none, Nothing))
             Dim both As IQueryable = context.Orders.Where(Function(o) o.OrderID = 11031 OrElse o.OrderID = 11032)
             Assert.Equal("Expected a single response", Assert.Throws(Of Exception)(Function() context.GetResource(both, Nothing)).Message)
             Dim one As IQueryable = context.Orders.Where(Function(o) o.OrderID = 11031)
@@ -132,6 +134,9 @@ Public Class DataContextTests
         Dim clone As OpenAccessDataContext = CType(context.Clone(), OpenAccessDataContext)
         Assert.NotSame(context, clone)
         Assert.Same(context.Scope, clone.Scope)
+        Using data As New OADataContext()
+            Assert.Same(data.Scope, CType(data.Clone(), OADataContext).Scope)
+        End Using
     End Sub
 
     <Fact>

@@ -23,6 +23,13 @@ Public Class OADataContext
 		Me.Scope = Model.ObjectScopeProvider1.GetNewObjectScope()
 	End Sub
 
+	''' <summary>
+	''' Takes the scope of the context that Clone copies, so the clone shares it.
+	''' </summary>
+	Public Sub New(ByVal _scope As IObjectScope)
+		MyBase.New(_scope)
+	End Sub
+
 
     Public ReadOnly Property Customers() As IQueryable(Of Model.Customer)
         Get

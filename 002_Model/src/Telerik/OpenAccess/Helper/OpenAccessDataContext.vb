@@ -98,7 +98,7 @@ Public Class OpenAccessDataContext
             End If
         Next
         If (targetObject Is Nothing) Then
-            Return New NoSuchObjectException("Object cannot be found.", Nothing)
+            Throw New NoSuchObjectException("Object cannot be found.", Nothing)
         End If
 
         ' Requires the exact type, so an instance of a subclass is rejected.
