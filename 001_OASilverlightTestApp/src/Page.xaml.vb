@@ -20,6 +20,11 @@ Partial Public Class Page
     Private orders As ObservableCollection(Of ServiceReference1.Order)
 
     Private orderDetails As ObservableCollection(Of ServiceReference1.OrderDetail)
+    ''' <summary>
+    ''' The latest request for the selected order's details. GetOrderDetailsCallBack reads only
+    ''' the reply to it, so an older reply that arrives late cannot replace the details.
+    ''' </summary>
+    Private orderDetailsRequest As IAsyncResult
 
     Public Sub New()
         InitializeComponent()
@@ -77,7 +82,7 @@ Partial Public Class Page
     Private Sub OnMenu1Opened(ByVal sender As Object, ByVal e As RoutedEventArgs)
         ' Opening the menu makes the right-clicked row current and selected, so BeginEdit in the
         ' click handlers acts on that row rather than the previously current one.
-        Dim row As GridViewRow = TryCast(CType(e, RadRoutedEventArgs).OriginalSource, GridViewRow)
+        Dim row As GridViewRow = TryCast(CType(sender, RadContextMenu).UIElement, GridViewRow)
         If row IsNot Nothing Then
             CType(row.Cells(0), GridViewCell).IsCurrent = True
             row.IsCurrent = CType(row.Cells(0), GridViewCell).IsCurrent
@@ -184,7 +189,7 @@ Partial Public Class Page
         If RadGridView1.SelectedRecords.Count > 0 Then
             Dim ord As ServiceReference1.Order = CType(CType(RadGridView1.SelectedRecords(0), DataRecord).Data, ServiceReference1.Order)
             ' Example: OrderID 10248 gives "OrderDetails?$filter=OrderID eq 10248".
-            context.BeginExecute(Of ServiceReference1.OrderDetail)(New Uri("OrderDetails?$filter=OrderID eq " & ord.OrderID, UriKind.Relative), AddressOf GetOrderDetailsCallBack, context)
+            orderDetailsRequest = context.BeginExecute(Of ServiceReference1.OrderDetail)(New Uri("OrderDetails?$filter=OrderID eq " & ord.OrderID, UriKind.Relative), AddressOf GetOrderDetailsCallBack, context)
         End If
     End Sub
 
@@ -215,9 +220,9 @@ Partial Public Class Page
     End Sub
 
     Private Sub GetOrderDetailsCallBack(ByVal asyncResult As IAsyncResult)
-        ' If no order is selected by the time the response arrives, the result is not read and the
-        ' detail grid keeps its current rows.
-        If RadGridView1.SelectedRecords.Count > 0 Then
+        ' If no order is selected by the time the response arrives, or a later selection has sent
+        ' its own request, the result is not read and the detail grid keeps its current rows.
+        If asyncResult Is orderDetailsRequest AndAlso RadGridView1.SelectedRecords.Count > 0 Then
             Dim service As DataServiceContext = CType(asyncResult.AsyncState, DataServiceContext)
 
             orderDetails = New ObservableCollection(Of ServiceReference1.OrderDetail)()
@@ -276,25 +281,40 @@ Partial Public Class Page
 
 
     ''' <summary>
-    ''' Every ended row edit here counts as an insert. The detail is added to the context and then
-    ''' to the local list.
+    ''' A committed insert takes the selected order's ID; the detail is added to the context and
+    ''' then to the local list. A committed edit marks the existing detail modified. A cancelled
+    ''' edit saves nothing.
     ''' </summary>
     Private Sub RadGridView2_RowEditEnded(ByVal sender As Object, ByVal e As Telerik.Windows.Controls.GridViewRowEditEndedEventArgs)
+        If e.EditAction = GridViewEditAction.Cancel Then Return
         Dim detail As ServiceReference1.OrderDetail = CType(e.NewData, ServiceReference1.OrderDetail)
         Dim ord As ServiceReference1.Order = CType(CType(RadGridView1.SelectedRecords(0), DataRecord).Data, ServiceReference1.Order)
-        context.AddToOrderDetails(detail)
-        context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
-        orderDetails.Add(detail)
+        If e.EditOperationType = GridViewEditOperationType.Insert Then
+            detail.OrderID = ord.OrderID
+            context.AddToOrderDetails(detail)
+            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
+            orderDetails.Add(detail)
+        Else
+            context.UpdateObject(detail)
+            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
+        End If
     End Sub
 
     ''' <summary>
-    ''' Every ended row edit here counts as an insert of a new order.
+    ''' A committed insert adds the new order to the context and the local list. A committed edit
+    ''' marks the existing order modified. A cancelled edit saves nothing.
     ''' </summary>
     Private Sub RadGridView1_RowEditEnded(ByVal sender As Object, ByVal e As Telerik.Windows.Controls.GridViewRowEditEndedEventArgs)
+        If e.EditAction = GridViewEditAction.Cancel Then Return
         Dim ord As ServiceReference1.Order = CType(e.NewData, ServiceReference1.Order)
-        context.AddToOrders(ord)
-        context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
-        orders.Add(ord)
+        If e.EditOperationType = GridViewEditOperationType.Insert Then
+            context.AddToOrders(ord)
+            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
+            orders.Add(ord)
+        Else
+            context.UpdateObject(ord)
+            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
+        End If
     End Sub
 
     ''' <summary>
