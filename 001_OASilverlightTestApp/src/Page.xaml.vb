@@ -292,12 +292,11 @@ Partial Public Class Page
         If e.EditOperationType = GridViewEditOperationType.Insert Then
             detail.OrderID = ord.OrderID
             context.AddToOrderDetails(detail)
-            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
             orderDetails.Add(detail)
         Else
             context.UpdateObject(detail)
-            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
         End If
+        context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
     End Sub
 
     ''' <summary>
@@ -309,12 +308,11 @@ Partial Public Class Page
         Dim ord As ServiceReference1.Order = CType(e.NewData, ServiceReference1.Order)
         If e.EditOperationType = GridViewEditOperationType.Insert Then
             context.AddToOrders(ord)
-            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
             orders.Add(ord)
         Else
             context.UpdateObject(ord)
-            context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
         End If
+        context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
     End Sub
 
     ''' <summary>
