@@ -44,72 +44,72 @@ Public Class Shipper
     Private Shared ReadOnly OpenAccessEnhancedSlotCount As Integer
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Function OpenAccessEnhancedGetshipperID_Renamed(ByVal a As Shipper) As Integer
-        Return a.shipperID_Renamed
+    Public Shared Function OpenAccessEnhancedGetshipperID_Renamed(ByVal instance As Shipper) As Integer
+        Return instance.shipperID_Renamed
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Sub OpenAccessEnhancedSetshipperID_Renamed(ByVal a As Shipper, ByVal b As Integer)
+    Public Shared Sub OpenAccessEnhancedSetshipperID_Renamed(ByVal instance As Shipper, ByVal value As Integer)
         ' Any attached state manager handles the key write whatever the flags are. Without one the
         ' field is assigned directly.
-        Dim c As SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-        If (c IsNot Nothing) Then
-            c.setIntField(a, 2 + Shipper.OpenAccessEnhancedInheritedFieldCount, a.shipperID_Renamed, b)
+        Dim sm As SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+        If (sm IsNot Nothing) Then
+            sm.setIntField(instance, 2 + Shipper.OpenAccessEnhancedInheritedFieldCount, instance.shipperID_Renamed, value)
             Exit Sub
         End If
-        a.shipperID_Renamed = b
+        instance.shipperID_Renamed = value
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Function OpenAccessEnhancedGetcompanyName_Renamed(ByVal a As Shipper) As String
-        If a.OpenAccessEnhancedFlags > 0 Then
-            Dim d As SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If d IsNot Nothing Then
-                Dim e As Integer = 0 + OpenAccessEnhancedInheritedFieldCount
-                If Not d.isLoaded(a, e) Then
-                    Return d.getStringField(a, e, a.companyName_Renamed)
+    Public Shared Function OpenAccessEnhancedGetcompanyName_Renamed(ByVal instance As Shipper) As String
+        If instance.OpenAccessEnhancedFlags > 0 Then
+            Dim sm As SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing Then
+                Dim fieldNo As Integer = 0 + OpenAccessEnhancedInheritedFieldCount
+                If Not sm.isLoaded(instance, fieldNo) Then
+                    Return sm.getStringField(instance, fieldNo, instance.companyName_Renamed)
                 End If
             End If
         End If
-        Return a.companyName_Renamed
+        Return instance.companyName_Renamed
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Sub OpenAccessEnhancedSetcompanyName_Renamed(ByVal a As Shipper, ByVal b As String)
-        If a.OpenAccessEnhancedFlags <> 0S Then
-            Dim c As SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If c IsNot Nothing Then
-                c.setStringField(a, 0 + Shipper.OpenAccessEnhancedInheritedFieldCount, a.companyName_Renamed, b)
+    Public Shared Sub OpenAccessEnhancedSetcompanyName_Renamed(ByVal instance As Shipper, ByVal value As String)
+        If instance.OpenAccessEnhancedFlags <> 0S Then
+            Dim sm As SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing Then
+                sm.setStringField(instance, 0 + Shipper.OpenAccessEnhancedInheritedFieldCount, instance.companyName_Renamed, value)
                 Exit Sub
             End If
         End If
-        a.companyName_Renamed = b
+        instance.companyName_Renamed = value
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Function OpenAccessEnhancedGetphone_Renamed(ByVal a As Shipper) As String
-        If a.OpenAccessEnhancedFlags > 0 Then
-            Dim d As SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If d IsNot Nothing Then
-                Dim e As Integer = 1 + OpenAccessEnhancedInheritedFieldCount
-                If Not d.isLoaded(a, e) Then
-                    Return d.getStringField(a, e, a.phone_Renamed)
+    Public Shared Function OpenAccessEnhancedGetphone_Renamed(ByVal instance As Shipper) As String
+        If instance.OpenAccessEnhancedFlags > 0 Then
+            Dim sm As SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing Then
+                Dim fieldNo As Integer = 1 + OpenAccessEnhancedInheritedFieldCount
+                If Not sm.isLoaded(instance, fieldNo) Then
+                    Return sm.getStringField(instance, fieldNo, instance.phone_Renamed)
                 End If
             End If
         End If
-        Return a.phone_Renamed
+        Return instance.phone_Renamed
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Shared Sub OpenAccessEnhancedSetphone_Renamed(ByVal a As Shipper, ByVal b As String)
-        If a.OpenAccessEnhancedFlags <> 0S Then
-            Dim c As SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If c IsNot Nothing Then
-                c.setStringField(a, 1 + Shipper.OpenAccessEnhancedInheritedFieldCount, a.phone_Renamed, b)
+    Public Shared Sub OpenAccessEnhancedSetphone_Renamed(ByVal instance As Shipper, ByVal value As String)
+        If instance.OpenAccessEnhancedFlags <> 0S Then
+            Dim sm As SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing Then
+                sm.setStringField(instance, 1 + Shipper.OpenAccessEnhancedInheritedFieldCount, instance.phone_Renamed, value)
                 Exit Sub
             End If
         End If
-        a.phone_Renamed = b
+        instance.phone_Renamed = value
     End Sub
 
     Public Sub New()
@@ -211,11 +211,11 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Sub OpenAccessEnhancedMakeDirty(ByVal a As String) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
+    Public Sub OpenAccessEnhancedMakeDirty(ByVal fieldName As String) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
         If (OpenAccessEnhancedStateManager Is Nothing) Then
             Exit Sub
         End If
-        OpenAccessEnhancedStateManager.makeDirty(Me, a)
+        OpenAccessEnhancedStateManager.makeDirty(Me, fieldName)
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
@@ -243,52 +243,52 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedReplaceStateManager(ByVal a As SPI.dataobjects.StateManager) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
+    Public Overridable Sub OpenAccessEnhancedReplaceStateManager(ByVal sm As SPI.dataobjects.StateManager) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
         ' While a manager is attached, that manager decides which manager comes next. The argument
         ' is stored directly only when none is attached.
         If (OpenAccessEnhancedStateManager IsNot Nothing) Then
-            Me.OpenAccessEnhancedStateManager = Me.OpenAccessEnhancedStateManager.replacingStateManager(Me, a)
+            Me.OpenAccessEnhancedStateManager = Me.OpenAccessEnhancedStateManager.replacingStateManager(Me, sm)
             Exit Sub
         End If
-        Me.OpenAccessEnhancedStateManager = a
+        Me.OpenAccessEnhancedStateManager = sm
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedReplaceField(ByVal a As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
+    Public Overridable Sub OpenAccessEnhancedReplaceField(ByVal fieldNumber As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
         ' Converts an absolute slot into this class's own 0..2 range. Any other value throws
         ' MemberAccessException. The cases must match the field order registered in Shared Sub
         ' New.
-        Select Case a - OpenAccessEnhancedInheritedFieldCount
+        Select Case fieldNumber - OpenAccessEnhancedInheritedFieldCount
             Case 0
                 ' Needs an attached state manager, because the new value is taken from it.
-                companyName_Renamed = OpenAccessEnhancedStateManager.replacingStringField(Me, a)
+                companyName_Renamed = OpenAccessEnhancedStateManager.replacingStringField(Me, fieldNumber)
             Case 1
-                phone_Renamed = OpenAccessEnhancedStateManager.replacingStringField(Me, a)
+                phone_Renamed = OpenAccessEnhancedStateManager.replacingStringField(Me, fieldNumber)
             Case 2
-                shipperID_Renamed = OpenAccessEnhancedStateManager.replacingIntField(Me, a)
+                shipperID_Renamed = OpenAccessEnhancedStateManager.replacingIntField(Me, fieldNumber)
             Case Else
                 Throw New System.MemberAccessException("Internal error: struct slot access (replaceField_invalidSlotNumber, slot=-1)")
         End Select
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedProvideField(ByVal a As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
+    Public Overridable Sub OpenAccessEnhancedProvideField(ByVal fieldNumber As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
         ' Same slot mapping as OpenAccessEnhancedReplaceField. Here the current field value is
         ' handed to the manager instead.
-        Select Case a - OpenAccessEnhancedInheritedFieldCount
+        Select Case fieldNumber - OpenAccessEnhancedInheritedFieldCount
             Case 0
-                OpenAccessEnhancedStateManager.providedStringField(Me, a, companyName_Renamed)
+                OpenAccessEnhancedStateManager.providedStringField(Me, fieldNumber, companyName_Renamed)
             Case 1
-                OpenAccessEnhancedStateManager.providedStringField(Me, a, phone_Renamed)
+                OpenAccessEnhancedStateManager.providedStringField(Me, fieldNumber, phone_Renamed)
             Case 2
-                OpenAccessEnhancedStateManager.providedIntField(Me, a, shipperID_Renamed)
+                OpenAccessEnhancedStateManager.providedIntField(Me, fieldNumber, shipperID_Renamed)
             Case Else
                 Throw New System.MemberAccessException("Internal error: struct slot access (provideField_invalidSlotNumber, slot=-1)")
         End Select
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyField(ByVal a As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
+    Public Overridable Sub OpenAccessEnhancedCopyField(ByVal fieldNumber As Integer) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
@@ -309,25 +309,25 @@ Public Class Shipper
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Sub OpenAccessEnhancedReplaceFields(ByVal a As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
-        Dim b As Integer
+    Public Sub OpenAccessEnhancedReplaceFields(ByVal fieldNumbers As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
+        Dim i As Integer
         ' Slots are handled in array order. An empty array does nothing, and a Nothing array
         ' throws on Length.
-        For b = 0 To a.Length - 1
-            OpenAccessEnhancedReplaceField(a(b))
+        For i = 0 To fieldNumbers.Length - 1
+            OpenAccessEnhancedReplaceField(fieldNumbers(i))
         Next
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Sub OpenAccessEnhancedProvideFields(ByVal a As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
-        Dim b As Integer
-        For b = 0 To a.Length - 1
-            OpenAccessEnhancedProvideField(a(b))
+    Public Sub OpenAccessEnhancedProvideFields(ByVal fieldNumbers As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
+        Dim i As Integer
+        For i = 0 To fieldNumbers.Length - 1
+            OpenAccessEnhancedProvideField(fieldNumbers(i))
         Next
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Sub OpenAccessEnhancedCopyFields(ByVal a As Object, ByVal b As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
+    Public Sub OpenAccessEnhancedCopyFields(ByVal source As Object, ByVal fieldNumbers As Integer()) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
     End Sub
 
     ''' <summary>
@@ -337,14 +337,14 @@ Public Class Shipper
     Shared Sub New()
         OpenAccessEnhancedSlotCount = 3
         OpenAccessEnhancedInheritedFieldCount = 0
-        Dim b(2) As System.Reflection.FieldInfo
-        b(0) = GetType(Shipper).GetField("companyName_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-        b(1) = GetType(Shipper).GetField("phone_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-        b(2) = GetType(Shipper).GetField("shipperID_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-        Dim a As Type = Nothing
+        Dim fields(2) As System.Reflection.FieldInfo
+        fields(0) = GetType(Shipper).GetField("companyName_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+        fields(1) = GetType(Shipper).GetField("phone_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+        fields(2) = GetType(Shipper).GetField("shipperID_Renamed", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+        Dim superclass As Type = Nothing
         ' A prototype instance is built during type initialization. The empty instance constructor
         ' keeps this free of side effects.
-        RT.PersistentClassesRegistry.RegisterType(GetType(Shipper), b, a, New Shipper())
+        RT.PersistentClassesRegistry.RegisterType(GetType(Shipper), fields, superclass, New Shipper())
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
@@ -354,25 +354,25 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldSupplier, ByVal b As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal supplier As SPI.dataobjects.ObjectIdFieldSupplier, ByVal oid As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal a As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
-        Dim b As RT.OID.IntIdentity = CType(a, RT.OID.IntIdentity)
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(ByVal oid As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
+        Dim typedId As RT.OID.IntIdentity = CType(oid, RT.OID.IntIdentity)
         Throw New System.MemberAccessException("Called CopyKeyFieldsToOjectId with Single Field Id.")
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal a As SPI.dataobjects.ObjectIdFieldConsumer, ByVal b As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
+    Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal consumer As SPI.dataobjects.ObjectIdFieldConsumer, ByVal oid As Object) Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal a As Object)
-        Dim b As RT.OID.IntIdentity = CType(a, RT.OID.IntIdentity)
+    Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(ByVal oid As Object)
+        Dim typedId As RT.OID.IntIdentity = CType(oid, RT.OID.IntIdentity)
         ' The key comes from an IntIdentity. Any other object type fails the CType cast with
         ' InvalidCastException.
-        shipperID_Renamed = b.getKey()
+        shipperID_Renamed = typedId.getKey()
     End Sub
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
@@ -383,39 +383,39 @@ Public Class Shipper
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal a As String) As Object Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
-        Return New RT.OID.IntIdentity(GetType(Shipper), a)
+    Public Overridable Function OpenAccessEnhancedNewObjectIdInstance(ByVal key As String) As Object Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewObjectIdInstance
+        Return New RT.OID.IntIdentity(GetType(Shipper), key)
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager, ByVal b As Object) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
+    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As SPI.dataobjects.StateManager, ByVal oid As Object) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
         ' Order matters: the manager must be attached before ReplaceFlags can read flags from it,
         ' and the key is copied last, straight into the field, without change tracking.
-        Dim c As Shipper = New Shipper()
-        c.OpenAccessEnhancedReplaceStateManager(a)
-        c.OpenAccessEnhancedReplaceFlags()
-        c.OpenAccessEnhancedCopyKeyFieldsFromObjectId(b)
-        Return c
+        Dim instance As Shipper = New Shipper()
+        instance.OpenAccessEnhancedReplaceStateManager(sm)
+        instance.OpenAccessEnhancedReplaceFlags()
+        instance.OpenAccessEnhancedCopyKeyFieldsFromObjectId(oid)
+        Return instance
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
-    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal a As SPI.dataobjects.StateManager) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
-        Dim b As Shipper = New Shipper()
-        b.OpenAccessEnhancedReplaceStateManager(a)
-        b.OpenAccessEnhancedReplaceFlags()
-        Return b
+    Public Overridable Function OpenAccessEnhancedNewInstance(ByVal sm As SPI.dataobjects.StateManager) As SPI.dataobjects.PersistenceCapable Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
+        Dim instance As Shipper = New Shipper()
+        instance.OpenAccessEnhancedReplaceStateManager(sm)
+        instance.OpenAccessEnhancedReplaceFlags()
+        Return instance
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
     Protected Overridable Function OpenAccessEnhancedMemberwiseClone() As Object Implements SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMemberwiseClone
         ' The state manager gets to act on this instance before the shallow copy is taken.
         OpenAccessEnhancedPreSerialize()
-        Dim a As Shipper = DirectCast(MemberwiseClone(), Shipper)
+        Dim clone As Shipper = DirectCast(MemberwiseClone(), Shipper)
         ' The copy is cut loose from the manager. Because it has no manager, its accessors always
         ' use the copied fields directly, even though the flags are non-zero.
-        a.OpenAccessEnhancedFlags = 1S
-        a.OpenAccessEnhancedStateManager = Nothing
-        Return a
+        clone.OpenAccessEnhancedFlags = 1S
+        clone.OpenAccessEnhancedStateManager = Nothing
+        Return clone
     End Function
 End Class
 End Namespace
