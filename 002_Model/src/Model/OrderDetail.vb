@@ -231,141 +231,141 @@ Public Property [Order]() As Model.Order
     Private Shared ReadOnly OpenAccessEnhancedInheritedFieldCount As Integer = 0
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetorderID_Renamed(a As OrderDetail) As Int32
-		Return a.orderID_Renamed
+	Public Shared Function OpenAccessEnhancedGetorderID_Renamed(instance As OrderDetail) As Int32
+		Return instance.orderID_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetorderID_Renamed(a As OrderDetail, b As Int32)
+	Public Shared Sub OpenAccessEnhancedSetorderID_Renamed(instance As OrderDetail, value As Int32)
 		 ' The key setters route through the manager whenever one is attached, regardless of
 		 ' flags. Without a manager they write the field directly.
-		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-         If c Is Nothing
-            a.orderID_Renamed = b
+		 Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+         If sm Is Nothing
+            instance.orderID_Renamed = value
          Else
-			c.setIntField(a, 1 + OpenAccessEnhancedInheritedFieldCount, a.orderID_Renamed, b)
+			sm.setIntField(instance, 1 + OpenAccessEnhancedInheritedFieldCount, instance.orderID_Renamed, value)
 		End If
 	End Sub
 	
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetproductID_Renamed(a As OrderDetail) As Int32
-		Return a.productID_Renamed
+	Public Shared Function OpenAccessEnhancedGetproductID_Renamed(instance As OrderDetail) As Int32
+		Return instance.productID_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetproductID_Renamed(a As OrderDetail, b As Int32)
-		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-         If c Is Nothing
-            a.productID_Renamed = b
+	Public Shared Sub OpenAccessEnhancedSetproductID_Renamed(instance As OrderDetail, value As Int32)
+		 Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+         If sm Is Nothing
+            instance.productID_Renamed = value
          Else
-			c.setIntField(a, 3 + OpenAccessEnhancedInheritedFieldCount, a.productID_Renamed, b)
+			sm.setIntField(instance, 3 + OpenAccessEnhancedInheritedFieldCount, instance.productID_Renamed, value)
 		End If
 	End Sub
 	
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetdiscount_Renamed(a As OrderDetail) As Single
+	Public Shared Function OpenAccessEnhancedGetdiscount_Renamed(instance As OrderDetail) As Single
 		' Discount, quantity and unit price are read through the state manager only when flags are
 		' positive, a manager is attached and the slot is not yet loaded. In every other case the
 		' backing field is returned as it is.
-		If a.OpenAccessEnhancedFlags > 0 Then
-			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If b IsNot Nothing
-				Dim c As Integer = 0 + OpenAccessEnhancedInheritedFieldCount
-				If Not b.isLoaded(a, c) Then
-					Return b.getFloatField(a, c, a.discount_Renamed)
+		If instance.OpenAccessEnhancedFlags > 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing
+				Dim fieldNo As Integer = 0 + OpenAccessEnhancedInheritedFieldCount
+				If Not sm.isLoaded(instance, fieldNo) Then
+					Return sm.getFloatField(instance, fieldNo, instance.discount_Renamed)
 				End If
 			End If
 		End If
-		Return a.discount_Renamed
+		Return instance.discount_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetdiscount_Renamed(a As OrderDetail, b As Single)
+	Public Shared Sub OpenAccessEnhancedSetdiscount_Renamed(instance As OrderDetail, value As Single)
 		' This setter tests flags <> 0, while the getter tests > 0. So negative flags still route
 		' writes through the manager, but reads come straight from the field.
-		If Not a.OpenAccessEnhancedFlags = 0 Then
-			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If c isNot Nothing
-				c.setFloatField(a, 0 + OpenAccessEnhancedInheritedFieldCount, a.discount_Renamed, b)
+		If Not instance.OpenAccessEnhancedFlags = 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm isNot Nothing
+				sm.setFloatField(instance, 0 + OpenAccessEnhancedInheritedFieldCount, instance.discount_Renamed, value)
                 Return
             End If
 		End If
-		a.discount_Renamed = b
+		instance.discount_Renamed = value
 	End Sub
 	
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetquantity_Renamed(a As OrderDetail) As Int16
-		If a.OpenAccessEnhancedFlags > 0 Then
-			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If b IsNot Nothing
-				Dim c As Integer = 4 + OpenAccessEnhancedInheritedFieldCount
-				If Not b.isLoaded(a, c) Then
-					Return b.getShortField(a, c, a.quantity_Renamed)
+	Public Shared Function OpenAccessEnhancedGetquantity_Renamed(instance As OrderDetail) As Int16
+		If instance.OpenAccessEnhancedFlags > 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing
+				Dim fieldNo As Integer = 4 + OpenAccessEnhancedInheritedFieldCount
+				If Not sm.isLoaded(instance, fieldNo) Then
+					Return sm.getShortField(instance, fieldNo, instance.quantity_Renamed)
 				End If
 			End If
 		End If
-		Return a.quantity_Renamed
+		Return instance.quantity_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetquantity_Renamed(a As OrderDetail, b As Int16)
-		If Not a.OpenAccessEnhancedFlags = 0 Then
-			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If c IsNot Nothing
-				c.setShortField(a, 4 + OpenAccessEnhancedInheritedFieldCount, a.quantity_Renamed, b)
+	Public Shared Sub OpenAccessEnhancedSetquantity_Renamed(instance As OrderDetail, value As Int16)
+		If Not instance.OpenAccessEnhancedFlags = 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing
+				sm.setShortField(instance, 4 + OpenAccessEnhancedInheritedFieldCount, instance.quantity_Renamed, value)
                 Return
             End If
 		End If
-		a.quantity_Renamed = b
+		instance.quantity_Renamed = value
 	End Sub
 	
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetunitPrice_Renamed(a As OrderDetail) As Decimal
-		If a.OpenAccessEnhancedFlags > 0 Then
-			Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If b IsNot Nothing
-				Dim c As Integer = 5 + OpenAccessEnhancedInheritedFieldCount
-				If Not b.isLoaded(a, c) Then
-					Return b.getDecimalField(a, c, a.unitPrice_Renamed)
+	Public Shared Function OpenAccessEnhancedGetunitPrice_Renamed(instance As OrderDetail) As Decimal
+		If instance.OpenAccessEnhancedFlags > 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing
+				Dim fieldNo As Integer = 5 + OpenAccessEnhancedInheritedFieldCount
+				If Not sm.isLoaded(instance, fieldNo) Then
+					Return sm.getDecimalField(instance, fieldNo, instance.unitPrice_Renamed)
 				End If
 			End If
 		End If
-		Return a.unitPrice_Renamed
+		Return instance.unitPrice_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetunitPrice_Renamed(a As OrderDetail, b As Decimal)
-		If Not a.OpenAccessEnhancedFlags = 0 Then
-			Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-            If c IsNot Nothing
-				c.setDecimalField(a, 5 + OpenAccessEnhancedInheritedFieldCount, a.unitPrice_Renamed, b)
+	Public Shared Sub OpenAccessEnhancedSetunitPrice_Renamed(instance As OrderDetail, value As Decimal)
+		If Not instance.OpenAccessEnhancedFlags = 0 Then
+			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+            If sm IsNot Nothing
+				sm.setDecimalField(instance, 5 + OpenAccessEnhancedInheritedFieldCount, instance.unitPrice_Renamed, value)
                 Return
             End If
 		End If
-        a.unitPrice_Renamed = b
+        instance.unitPrice_Renamed = value
 	End Sub
 	
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Function OpenAccessEnhancedGetorder_Renamed(a As OrderDetail) As Model.Order
+	Public Shared Function OpenAccessEnhancedGetorder_Renamed(instance As OrderDetail) As Model.Order
 		' Unlike the scalar getters, the Order reference ignores the flags. It asks the manager
 		' whenever one is attached and the slot is not loaded.
-		Dim b As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-		If b IsNot Nothing
-			Dim c As Integer = 2 + OpenAccessEnhancedInheritedFieldCount
-			If Not b.isLoaded(a, c) Then
-				Return DirectCast(b.getObjectField(a, c, a.order_Renamed), Model.Order)
+		Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+		If sm IsNot Nothing
+			Dim fieldNo As Integer = 2 + OpenAccessEnhancedInheritedFieldCount
+			If Not sm.isLoaded(instance, fieldNo) Then
+				Return DirectCast(sm.getObjectField(instance, fieldNo, instance.order_Renamed), Model.Order)
 			End If
 		End If
-		Return a.order_Renamed
+		Return instance.order_Renamed
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Shared Sub OpenAccessEnhancedSetorder_Renamed(a As OrderDetail, b As Model.Order)
-		 Dim c As Telerik.OpenAccess.SPI.dataobjects.StateManager = a.OpenAccessEnhancedStateManager
-         If c Is Nothing
-            a.order_Renamed = b
+	Public Shared Sub OpenAccessEnhancedSetorder_Renamed(instance As OrderDetail, value As Model.Order)
+		 Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
+         If sm Is Nothing
+            instance.order_Renamed = value
          Else
-			c.setObjectField(a, 2 + OpenAccessEnhancedInheritedFieldCount, a.order_Renamed, b)
+			sm.setObjectField(instance, 2 + OpenAccessEnhancedInheritedFieldCount, instance.order_Renamed, value)
 		End If
 	End Sub
 	
@@ -412,12 +412,12 @@ Public Property [Order]() As Model.Order
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Sub OpenAccessEnhancedMakeDirty(a As String) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
+	Public Sub OpenAccessEnhancedMakeDirty(fieldName As String) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedMakeDirty
 		' Without a state manager, marking a field dirty does nothing.
 		If OpenAccessEnhancedStateManager Is Nothing Then
 			Return
 		End If
-		OpenAccessEnhancedStateManager.makeDirty(Me, a)
+		OpenAccessEnhancedStateManager.makeDirty(Me, fieldName)
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -446,72 +446,72 @@ Public Property [Order]() As Model.Order
 	End Function 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedReplaceStateManager(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
+	Public Overridable Sub OpenAccessEnhancedReplaceStateManager(sm As Telerik.OpenAccess.SPI.dataobjects.StateManager) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceStateManager
 		' An attached manager decides its own replacement through replacingStateManager. The new
 		' manager is stored directly only when none is attached yet.
 		If OpenAccessEnhancedStateManager IsNot Nothing Then
-			OpenAccessEnhancedStateManager = OpenAccessEnhancedStateManager.replacingStateManager(Me, a)
+			OpenAccessEnhancedStateManager = OpenAccessEnhancedStateManager.replacingStateManager(Me, sm)
 		Else
-			OpenAccessEnhancedStateManager = a
+			OpenAccessEnhancedStateManager = sm
 		End If
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedReplaceField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
+	Public Overridable Sub OpenAccessEnhancedReplaceField(fieldNumber As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceField
 		' The state manager pushes a value into one slot. Any slot outside 0 to 5 throws
 		' MemberAccessException.
-		Select Case a - OpenAccessEnhancedInheritedFieldCount
+		Select Case fieldNumber - OpenAccessEnhancedInheritedFieldCount
 			Case 0
-				Me.discount_Renamed = Me.OpenAccessEnhancedStateManager.replacingFloatField(Me, a)
+				Me.discount_Renamed = Me.OpenAccessEnhancedStateManager.replacingFloatField(Me, fieldNumber)
 				Return
 			Case 1
-				Me.orderID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, a)
+				Me.orderID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, fieldNumber)
 				Return
 			Case 2
-				Me.order_Renamed = DirectCast(Me.OpenAccessEnhancedStateManager.replacingObjectField(Me, a), Model.Order)
+				Me.order_Renamed = DirectCast(Me.OpenAccessEnhancedStateManager.replacingObjectField(Me, fieldNumber), Model.Order)
 				Return
 			Case 3
-				Me.productID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, a)
+				Me.productID_Renamed = Me.OpenAccessEnhancedStateManager.replacingIntField(Me, fieldNumber)
 				Return
 			Case 4
-				Me.quantity_Renamed = Me.OpenAccessEnhancedStateManager.replacingShortField(Me, a)
+				Me.quantity_Renamed = Me.OpenAccessEnhancedStateManager.replacingShortField(Me, fieldNumber)
 				Return
 			Case 5
-				Me.unitPrice_Renamed = Me.OpenAccessEnhancedStateManager.replacingDecimalField(Me, a)
+				Me.unitPrice_Renamed = Me.OpenAccessEnhancedStateManager.replacingDecimalField(Me, fieldNumber)
 				Return
 		End Select
 		Throw New System.MemberAccessException("Internal error: struct slot access (replaceField_invalidSlotNumber, slot=-1)")
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedProvideField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
+	Public Overridable Sub OpenAccessEnhancedProvideField(fieldNumber As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideField
 		' This hands the current value of one slot to the state manager. It uses the same
 		' numbering and the same failure for an unknown slot as OpenAccessEnhancedReplaceField.
-		Select Case a - OpenAccessEnhancedInheritedFieldCount
+		Select Case fieldNumber - OpenAccessEnhancedInheritedFieldCount
 			Case 0
-				Me.OpenAccessEnhancedStateManager.providedFloatField(Me, a, Me.discount_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedFloatField(Me, fieldNumber, Me.discount_Renamed)
 				Return
 			Case 1
-				Me.OpenAccessEnhancedStateManager.providedIntField(Me, a, Me.orderID_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedIntField(Me, fieldNumber, Me.orderID_Renamed)
 				Return
 			Case 2
-				Me.OpenAccessEnhancedStateManager.providedObjectField(Me, a, Me.order_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedObjectField(Me, fieldNumber, Me.order_Renamed)
 				Return
 			Case 3
-				Me.OpenAccessEnhancedStateManager.providedIntField(Me, a, Me.productID_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedIntField(Me, fieldNumber, Me.productID_Renamed)
 				Return
 			Case 4
-				Me.OpenAccessEnhancedStateManager.providedShortField(Me, a, Me.quantity_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedShortField(Me, fieldNumber, Me.quantity_Renamed)
 				Return
 			Case 5
-				Me.OpenAccessEnhancedStateManager.providedDecimalField(Me, a, Me.unitPrice_Renamed)
+				Me.OpenAccessEnhancedStateManager.providedDecimalField(Me, fieldNumber, Me.unitPrice_Renamed)
 				Return
 		End Select
 		Throw New System.MemberAccessException("Internal error: struct slot access (provideField_invalidSlotNumber, slot=-1)")
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyField(a As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
+	Public Overridable Sub OpenAccessEnhancedCopyField(fieldNumber As Integer) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyField
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -531,44 +531,44 @@ Public Property [Order]() As Model.Order
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Sub OpenAccessEnhancedReplaceFields(a As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
-		Dim b As Integer = 0
+	Public Sub OpenAccessEnhancedReplaceFields(fieldNumbers As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedReplaceFields
+		Dim i As Integer = 0
 		' Applies each slot in array order. An invalid slot throws partway through, after the
 		' earlier slots have already been applied.
-		While b < a.Length
-			Me.OpenAccessEnhancedReplaceField(a(b))
-			b += 1
+		While i < fieldNumbers.Length
+			Me.OpenAccessEnhancedReplaceField(fieldNumbers(i))
+			i += 1
 		End While
 	End Sub 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Sub OpenAccessEnhancedProvideFields(a As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
-		Dim b As Integer = 0
-		While b < a.Length
-			Me.OpenAccessEnhancedProvideField(a(b))
-			b += 1
+	Public Sub OpenAccessEnhancedProvideFields(fieldNumbers As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedProvideFields
+		Dim i As Integer = 0
+		While i < fieldNumbers.Length
+			Me.OpenAccessEnhancedProvideField(fieldNumbers(i))
+			i += 1
 		End While
 	End Sub 
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Sub OpenAccessEnhancedCopyFields(a As Object, b As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
+	Public Sub OpenAccessEnhancedCopyFields(source As Object, fieldNumbers As Integer()) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyFields
 	End Sub 
 
 	''' <summary>
-	''' Registers the type with the runtime, passing the FieldInfo array in slot order. x(5) gives
+	''' Registers the type with the runtime, passing the FieldInfo array in slot order. fields(5) gives
 	''' six elements, indexes 0 to 5. Reordering this array without changing the slot numbers
 	''' elsewhere would route values into the wrong fields.
 	''' </summary>
 	Shared Sub New()
-		Dim x(5) As Reflection.FieldInfo
-        x(0) = GetType(OrderDetail).GetField("discount_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        x(1) = GetType(OrderDetail).GetField("orderID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        x(2) = GetType(OrderDetail).GetField("order_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        x(3) = GetType(OrderDetail).GetField("productID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        x(4) = GetType(OrderDetail).GetField("quantity_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        x(5) = GetType(OrderDetail).GetField("unitPrice_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-		Dim y As Type = Nothing
-		Telerik.OpenAccess.RT.PersistentClassesRegistry.RegisterType(GetType(OrderDetail), x, y, New OrderDetail)
+		Dim fields(5) As Reflection.FieldInfo
+        fields(0) = GetType(OrderDetail).GetField("discount_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        fields(1) = GetType(OrderDetail).GetField("orderID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        fields(2) = GetType(OrderDetail).GetField("order_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        fields(3) = GetType(OrderDetail).GetField("productID_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        fields(4) = GetType(OrderDetail).GetField("quantity_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        fields(5) = GetType(OrderDetail).GetField("unitPrice_Renamed", System.Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+		Dim superclass As Type = Nothing
+		Telerik.OpenAccess.RT.PersistentClassesRegistry.RegisterType(GetType(OrderDetail), fields, superclass, New OrderDetail)
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -578,29 +578,29 @@ Public Property [Order]() As Model.Order
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, b As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(supplier As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldSupplier, oid As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(a As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsToObjectId(oid As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsToObjectId
 		' The argument must be an OrderDetail.ID. Any other type makes DirectCast throw
 		' InvalidCastException.
-		Dim b As Model.OrderDetail.ID = DirectCast(a, Model.OrderDetail.ID)
-		b.orderID_Renamed = Me.orderID_Renamed
-		b.productID_Renamed = Me.productID_Renamed
+		Dim objectId As Model.OrderDetail.ID = DirectCast(oid, Model.OrderDetail.ID)
+		objectId.orderID_Renamed = Me.orderID_Renamed
+		objectId.productID_Renamed = Me.productID_Renamed
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, b As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
+	Public Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(consumer As Telerik.OpenAccess.SPI.dataobjects.ObjectIdFieldConsumer, oid As Object) Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedCopyKeyFieldsFromObjectId
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(a As Object)
+	Protected Overridable Sub OpenAccessEnhancedCopyKeyFieldsFromObjectId(oid As Object)
 		' Writes the backing fields directly, so no change events are raised and no state manager
 		' is involved.
-		Dim b As Model.OrderDetail.ID = DirectCast(a, Model.OrderDetail.ID)
-		Me.orderID_Renamed = b.orderID_Renamed
-		Me.productID_Renamed = b.productID_Renamed
+		Dim objectId As Model.OrderDetail.ID = DirectCast(oid, Model.OrderDetail.ID)
+		Me.orderID_Renamed = objectId.orderID_Renamed
+		Me.productID_Renamed = objectId.productID_Renamed
 	End Sub
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -614,23 +614,23 @@ Public Property [Order]() As Model.Order
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager, b As Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
+	Public Overridable Function OpenAccessEnhancedNewInstance(sm As Telerik.OpenAccess.SPI.dataobjects.StateManager, oid As Object) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
 		' Order matters here. The manager must be attached before ReplaceFlags, which returns
 		' early without one. The key fields are then copied straight into the backing fields,
 		' bypassing the setters, so no change events are raised and no manager calls are made.
-		Dim c As OrderDetail = New OrderDetail
-		c.OpenAccessEnhancedReplaceStateManager(a)
-		c.OpenAccessEnhancedReplaceFlags()
-		c.OpenAccessEnhancedCopyKeyFieldsFromObjectId(b)
-		Return c
+		Dim instance As OrderDetail = New OrderDetail
+		instance.OpenAccessEnhancedReplaceStateManager(sm)
+		instance.OpenAccessEnhancedReplaceFlags()
+		instance.OpenAccessEnhancedCopyKeyFieldsFromObjectId(oid)
+		Return instance
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
-	Public Overridable Function OpenAccessEnhancedNewInstance(a As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
-		Dim b As OrderDetail = New OrderDetail
-		b.OpenAccessEnhancedReplaceStateManager(a)
-		b.OpenAccessEnhancedReplaceFlags()
-		Return b
+	Public Overridable Function OpenAccessEnhancedNewInstance(sm As Telerik.OpenAccess.SPI.dataobjects.StateManager) As Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable.OpenAccessEnhancedNewInstance
+		Dim instance As OrderDetail = New OrderDetail
+		instance.OpenAccessEnhancedReplaceStateManager(sm)
+		instance.OpenAccessEnhancedReplaceFlags()
+		Return instance
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
@@ -639,11 +639,11 @@ Public Property [Order]() As Model.Order
 		' detached: it has no manager, so its getters and setters fall through to its own fields
 		' even though flags is 1.
 		Me.OpenAccessEnhancedPreSerialize()
-		 Dim b As OrderDetail = DirectCast(Me.MemberwiseClone, OrderDetail)
+		 Dim clone As OrderDetail = DirectCast(Me.MemberwiseClone, OrderDetail)
 		' Flags set to 1 with no manager make the getters return the copied field values.
-		b.OpenAccessEnhancedFlags = 1
-		b.OpenAccessEnhancedStateManager = Nothing
-		Return b
+		clone.OpenAccessEnhancedFlags = 1
+		clone.OpenAccessEnhancedStateManager = Nothing
+		Return clone
 	End Function
 
 #End Region
