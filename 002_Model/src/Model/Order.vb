@@ -423,7 +423,7 @@ Public Shared Function OpenAccessEnhancedGetshipAddress_Renamed(ByVal instance A
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 7 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipAddress_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipAddress_Renamed)
 			End If
 		End If
 		Return instance.shipAddress_Renamed
@@ -447,7 +447,7 @@ Public Shared Function OpenAccessEnhancedGetshipCity_Renamed(ByVal instance As O
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 8 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipCity_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipCity_Renamed)
 			End If
 		End If
 		Return instance.shipCity_Renamed
@@ -471,7 +471,7 @@ Public Shared Function OpenAccessEnhancedGetshipCountry_Renamed(ByVal instance A
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 9 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipCountry_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipCountry_Renamed)
 			End If
 		End If
 		Return instance.shipCountry_Renamed
@@ -495,7 +495,7 @@ Public Shared Function OpenAccessEnhancedGetshipName_Renamed(ByVal instance As O
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 10 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipName_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipName_Renamed)
 			End If
 		End If
 		Return instance.shipName_Renamed
@@ -519,7 +519,7 @@ Public Shared Function OpenAccessEnhancedGetshipPostalCode_Renamed(ByVal instanc
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 11 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipPostalCode_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipPostalCode_Renamed)
 			End If
 		End If
 		Return instance.shipPostalCode_Renamed
@@ -543,7 +543,7 @@ Public Shared Function OpenAccessEnhancedGetshipRegion_Renamed(ByVal instance As
 			Dim sm As Telerik.OpenAccess.SPI.dataobjects.StateManager = instance.OpenAccessEnhancedStateManager
 			if not sm Is Nothing then
 				Dim fieldNumberWithInhericance As Integer = 12 + OpenAccessEnhancedInheritedFieldCount
-				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	CType(sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipRegion_Renamed), System.String)
+				if not sm.isLoaded(Instance, fieldNumberWithInhericance) then return 	sm.getStringField(Instance, fieldNumberWithInhericance, instance.shipRegion_Renamed)
 			End If
 		End If
 		Return instance.shipRegion_Renamed
