@@ -671,9 +671,8 @@ Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
 	''' each entry must match the constants used in the accessors and the Select Case blocks.
 	''' </summary>
 	Shared Sub New()
-		' This count, the size of the fields array and the 12 in
-		' OpenAccessEnhancedGetManagedFieldCount must change together when a persistent field is
-		' added or removed.
+		' This count and the size of the fields array must change together when a persistent field
+		' is added or removed.
 		OpenAccessEnhancedSlotCount = 12
 		OpenAccessEnhancedInheritedFieldCount = 0
 		Dim fields(11) As System.Reflection.FieldInfo
@@ -702,7 +701,7 @@ Implements Telerik.OpenAccess.SPI.dataobjects.PersistenceCapable
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
 	Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Integer
 		' Example: 12 local slots plus an inherited count of 0 gives 12 managed fields.
-		Return 12 + OpenAccessEnhancedInheritedFieldCount
+		Return OpenAccessEnhancedSlotCount + OpenAccessEnhancedInheritedFieldCount
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _

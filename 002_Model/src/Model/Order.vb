@@ -249,9 +249,8 @@ End Sub
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
 Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Integer
-			' 15 own slots plus 0 inherited gives 15. This must equal OpenAccessEnhancedSlotCount
-			' and the size of the registered field array.
-			return 15 + OpenAccessEnhancedInheritedFieldCount
+			' 15 own slots plus 0 inherited gives 15, the size of the registered field array.
+			return OpenAccessEnhancedSlotCount + OpenAccessEnhancedInheritedFieldCount
 End Function
 
 <System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _

@@ -225,7 +225,6 @@ Public Property [Order]() As Model.Order
 	''' The six slots are numbered by field name in alphabetical order: discount 0, orderID 1, order
 	''' 2, productID 3, quantity 4, unitPrice 5. The FieldInfo array in the shared constructor, both
 	''' Select Case blocks and every index passed to the state manager must use this same numbering.
-	''' This count must also equal the 6 returned by OpenAccessEnhancedGetManagedFieldCount.
 	''' </summary>
 	Private Shared ReadOnly OpenAccessEnhancedSlotCount As Integer = 6
     Private Shared ReadOnly OpenAccessEnhancedInheritedFieldCount As Integer = 0
@@ -573,8 +572,8 @@ Public Property [Order]() As Model.Order
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _
 	Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Int32
-		' Stays in step with OpenAccessEnhancedSlotCount. Both describe the six managed fields.
-		Return 6 + OpenAccessEnhancedInheritedFieldCount
+		' The six managed fields plus the inherited count.
+		Return OpenAccessEnhancedSlotCount + OpenAccessEnhancedInheritedFieldCount
 	End Function
 
 	<System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Never)> _

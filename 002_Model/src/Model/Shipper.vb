@@ -350,7 +350,7 @@ Public Class Shipper
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
     Public Shared Function OpenAccessEnhancedGetManagedFieldCount() As Integer
         ' Example: 3 own fields + 0 inherited = 3.
-        Return 3 + OpenAccessEnhancedInheritedFieldCount
+        Return OpenAccessEnhancedSlotCount + OpenAccessEnhancedInheritedFieldCount
     End Function
 
     <System.ComponentModel.EditorBrowsableAttribute(ComponentModel.EditorBrowsableState.Never)> _
