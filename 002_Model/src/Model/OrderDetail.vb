@@ -72,7 +72,6 @@ Public Class OrderDetail
             idx = s.IndexOf("-"c, start)
             Me.orderID_Renamed = Integer.Parse(s.Substring(start, idx - start))
             start = idx + 1
-            idx = s.IndexOf("-"c, start)
             Me.productID_Renamed = Integer.Parse(s.Substring(start))
         End Sub
 
