@@ -83,7 +83,7 @@ Public Class Territory
 #End Region
 
 
-#Region "Persistence-By-Reachability_Renamed Property Overrides"
+#Region "Persistence-By-Reachability Property Overrides"
 #End Region
 
 
