@@ -199,7 +199,6 @@ Partial Public Class Page
         ' The selected item is cast to OrderDetail, so this handler fits only a grid bound to
         ' order details.
         Dim ord As ServiceReference1.OrderDetail = CType(grid.SelectedItem, ServiceReference1.OrderDetail)
-        Dim rec As Record = grid.SelectedRecord
 
         context.UpdateObject(ord)
         context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
