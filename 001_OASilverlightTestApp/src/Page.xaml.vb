@@ -198,9 +198,9 @@ Partial Public Class Page
         Dim grid As RadGridView = CType(e.Source, RadGridView)
         ' The selected item is cast to OrderDetail, so this handler fits only a grid bound to
         ' order details.
-        Dim ord As ServiceReference1.OrderDetail = CType(grid.SelectedItem, ServiceReference1.OrderDetail)
+        Dim detail As ServiceReference1.OrderDetail = CType(grid.SelectedItem, ServiceReference1.OrderDetail)
 
-        context.UpdateObject(ord)
+        context.UpdateObject(detail)
         context.BeginSaveChanges(SaveChangesOptions.ContinueOnError, AddressOf OnSaveAllComplete, Nothing)
     End Sub
 
