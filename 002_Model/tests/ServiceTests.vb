@@ -22,7 +22,7 @@ Public Class ServiceFixture
 End Class
 
 ''' <summary>
-''' The back end's jobs over HTTP, in OData's Atom format.
+''' The back end's requests over HTTP, in OData's Atom format.
 ''' </summary>
 Public Class ServiceTests
     Implements IClassFixture(Of ServiceFixture)
